@@ -47,9 +47,9 @@ Public Class Form2
 
         rkNotesBranotix.Close()
 
-        ' Only name and title are pushed back to Form1; INIPass keeps its old value.
         Form1.Pub_Name = Me.TxtName.Text
         Form1.Pub_Title = Me.TxtTitle.Text
+        Form1.INIPass = Me.txtIniDir.Text
 
         Me.Close()
     End Sub

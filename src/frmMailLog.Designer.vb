@@ -22,7 +22,17 @@ Partial Class frmMailLog
     'コード エディタを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.lblLog = New System.Windows.Forms.Label
         Me.SuspendLayout()
+        '
+        'lblLog
+        '
+        Me.lblLog.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblLog.Location = New System.Drawing.Point(0, 0)
+        Me.lblLog.Name = "lblLog"
+        Me.lblLog.Padding = New System.Windows.Forms.Padding(4)
+        Me.lblLog.Size = New System.Drawing.Size(470, 100)
+        Me.lblLog.TabIndex = 0
         '
         'frmMailLog
         '
@@ -30,6 +40,7 @@ Partial Class frmMailLog
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Window
         Me.ClientSize = New System.Drawing.Size(470, 100)
+        Me.Controls.Add(Me.lblLog)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -41,4 +52,5 @@ Partial Class frmMailLog
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents lblLog As System.Windows.Forms.Label
 End Class
