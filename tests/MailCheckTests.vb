@@ -28,7 +28,6 @@ Public Class MailCheckTests
 
     Public Sub Dispose() Implements System.IDisposable.Dispose
         f.mnuSyuryo.PerformClick()
-        NotesBranotix.My.MyProject.Forms.frmMailLog.Close()
         System.IO.Directory.Delete(dir, True)
     End Sub
 
