@@ -10,7 +10,7 @@ Public Class NotesSession
     ''' Server is unused. DbFile is the folder, relative to the current directory.
     ''' </summary>
     Public Function GetDatabase(ByVal Server As String, ByVal DbFile As String) As NotesDatabase
-        Return New NotesDatabase(System.IO.Path.GetFullPath(FileSystemObject.LocalPath(DbFile)))
+        Return New NotesDatabase(FileSystemObject.LocalPath(DbFile))
     End Function
 End Class
 
