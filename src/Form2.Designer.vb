@@ -126,7 +126,7 @@ Partial Class Form2
         Me.OpenFileDialog1.DefaultExt = "ini"
         Me.OpenFileDialog1.FileName = "notes.ini"
         Me.OpenFileDialog1.Filter = "notes.ini|notes.ini"
-        Me.OpenFileDialog1.InitialDirectory = "C:\Program Files\IBM\Lotus\Notes\notes.ini"
+        Me.OpenFileDialog1.InitialDirectory = "C:\Program Files\IBM\Lotus\Notes"
         '
         'btnSansho
         '

@@ -10,7 +10,8 @@ Public Class IniFile
             IniFilePath = value
             If fso.FileExists(IniFilePath) Then
                 f = fso.OpenTextFile(IniFilePath, 1)
-                Content = f.ReadAll
+                ' ReadAll raises an error on an empty file.
+                If f.AtEndOfStream Then Content = "" Else Content = f.ReadAll
                 f.close()
                 f = Nothing
             Else

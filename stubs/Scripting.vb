@@ -35,6 +35,12 @@ Public Class TextStream
         Me.reader = reader
     End Sub
 
+    Public ReadOnly Property AtEndOfStream() As Boolean
+        Get
+            Return Me.reader.Peek() < 0
+        End Get
+    End Property
+
     Public Function ReadAll() As String
         Return Me.reader.ReadToEnd()
     End Function
