@@ -30,8 +30,8 @@ Public Class IniFile
     ''' unchanged, so loops from StartLine + 1 to EndLine run zero times.
     ''' </summary>
     Private Sub FindSection(ByRef StartLine, ByRef EndLine)
-        Dim ss, a, i
-        Dim l, LeftText
+        Dim a, i
+        Dim l
         a = ContentArray
         For i = 0 To UBound(a)
             l = UCase(Trim(a(i)))
@@ -57,10 +57,10 @@ Public Class IniFile
     End Sub
     Public Property Value()
         Get
-            Dim a, l, LeftText, EqualSign
-            Dim i, ii
+            Dim a, l, EqualSign
+            Dim i
             Dim StartLine, EndLine
-            Dim s, p, r
+            Dim p
             a = ContentArray
             StartLine = -1
             EndLine = -2
@@ -85,9 +85,8 @@ Public Class IniFile
         End Get
         Set(ByVal vNewValue)
             Dim a, l, LeftText, EqualSign
-            Dim i, ii
+            Dim i
             Dim StartLine, EndLine
-            Dim s
             StartLine = -1
             EndLine = -2
             FindSection(StartLine, EndLine)
