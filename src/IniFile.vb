@@ -84,7 +84,7 @@ Public Class IniFile
             Next
         End Get
         Set(ByVal vNewValue)
-            Dim a, l, LeftText, EqualSign
+            Dim a, l, KeyLine, EqualSign
             Dim i
             Dim StartLine, EndLine
             StartLine = -1
@@ -94,19 +94,19 @@ Public Class IniFile
                 Content = Content & vbCrLf & "[" & Section & "]" & vbCrLf & Key & "=" & vNewValue
             Else
                 a = ContentArray
-                LeftText = -1
+                KeyLine = -1
                 ' There is no Exit For, so every matching line in the section is rewritten.
                 For i = StartLine + 1 To EndLine
                     l = Trim(a(i))
                     If UCase(Left(l, Len(Key))) = UCase(Key) Then
                         EqualSign = Mid(l, Len(Key) + 1, 1)
                         If EqualSign = " " Or EqualSign = vbTab Or EqualSign = "=" Then
-                            LeftText = i
+                            KeyLine = i
                             a(i) = Key & "=" & vNewValue
                         End If
                     End If
                 Next
-                If LeftText = -1 Then
+                If KeyLine = -1 Then
                     ReDim Preserve a(UBound(a) + 1)
                     ' Example: lines "[A]", "x=1", "", "[B]" give EndLine 1. The blank line and
                     ' "[B]" shift down and the new key lands at index 2.
