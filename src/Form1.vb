@@ -6,7 +6,7 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'レジストリから設定を読み込む(初回起動時はキーが無いので空のまま)
         Dim rkNotesBranotix As Microsoft.Win32.RegistryKey = _
-                Microsoft.Win32.Registry.CurrentUser.OpenSubKey(Form2.cnsSaka)
+                Microsoft.Win32.Registry.CurrentUser.OpenSubKey(Form2.cnsSubKey)
         If rkNotesBranotix IsNot Nothing Then
             Me.Pub_Name = rkNotesBranotix.GetValue("name", "")
             Me.Pub_Title = rkNotesBranotix.GetValue("title", "")
@@ -51,7 +51,7 @@ Public Class Form1
 
         'lastReadDate が日付でない(初回起動時、設定保存後の "AAA")ときは全部のメールが新着
         Dim rkNotesBranotix As Microsoft.Win32.RegistryKey = _
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Form2.cnsSaka)
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Form2.cnsSubKey)
         Dim lastReadDate As Date = Date.MinValue
         Date.TryParse(rkNotesBranotix.GetValue("lastReadDate", ""), lastReadDate)
         Dim newest As Date = lastReadDate

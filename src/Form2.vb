@@ -2,7 +2,7 @@ Public Class Form2
     ''' <summary>
     ''' Relative to HKEY_CURRENT_USER, so each Windows user keeps separate settings.
     ''' </summary>
-    Public Const cnsSaka As String = "Software\NotesBranotix\Prefs"
+    Public Const cnsSubKey As String = "Software\NotesBranotix\Prefs"
 
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.TxtName.Text = Form1.Pub_Name
@@ -24,7 +24,7 @@ Public Class Form2
         '基本情報をレジストリに保存
 
         Dim rkNotesBranotix As Microsoft.Win32.RegistryKey = _
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(cnsSaka)
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(cnsSubKey)
 
         If Me.TxtName.Text <> "" Then
             rkNotesBranotix.SetValue("name", Me.TxtName.Text)

@@ -33,10 +33,10 @@ Public Class MailCheckTests
 
     Private Shared Property LastReadDate() As String
         Get
-            Return Microsoft.Win32.Registry.CurrentUser.OpenSubKey(NotesBranotix.Form2.cnsSaka).GetValue("lastReadDate")
+            Return Microsoft.Win32.Registry.CurrentUser.OpenSubKey(NotesBranotix.Form2.cnsSubKey).GetValue("lastReadDate")
         End Get
         Set(ByVal value As String)
-            Microsoft.Win32.Registry.CurrentUser.CreateSubKey(NotesBranotix.Form2.cnsSaka).SetValue("lastReadDate", value)
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey(NotesBranotix.Form2.cnsSubKey).SetValue("lastReadDate", value)
         End Set
     End Property
 

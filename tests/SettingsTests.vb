@@ -1,13 +1,13 @@
 Imports Xunit
 
 ''' <summary>
-''' These tests share the program's registry key (HKEY_CURRENT_USER\Form2.cnsSaka) and run one at a time.
+''' These tests share the program's registry key (HKEY_CURRENT_USER\Form2.cnsSubKey) and run one at a time.
 ''' </summary>
 <Collection("Registry")>
 Public Class SettingsTests
 
     Private Shared Sub SaveSettings(ByVal name As String, ByVal title As String, ByVal iniPath As String)
-        Dim rk As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(NotesBranotix.Form2.cnsSaka)
+        Dim rk As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(NotesBranotix.Form2.cnsSubKey)
         rk.SetValue("name", name)
         rk.SetValue("title", title)
         rk.SetValue("NotesIniPath", iniPath)
@@ -37,7 +37,7 @@ Public Class SettingsTests
             frm.Button1.PerformClick()
         End Using
 
-        Dim rk As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(NotesBranotix.Form2.cnsSaka)
+        Dim rk As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(NotesBranotix.Form2.cnsSubKey)
         Assert.Equal("鈴木", rk.GetValue("name"))
         Assert.Equal("見積", rk.GetValue("title"))
         Assert.Equal("C:\Notes\notes.ini", rk.GetValue("NotesIniPath"))
