@@ -1,7 +1,7 @@
 Public Class Form1
     Public Pub_Name As String = ""
     Public Pub_Title As String = ""
-    Public INIPass As String = ""
+    Public INIPath As String = ""
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'レジストリから設定を読み込む(初回起動時はキーが無いので空のまま)
@@ -10,7 +10,7 @@ Public Class Form1
         If rkNotesBranotix IsNot Nothing Then
             Me.Pub_Name = rkNotesBranotix.GetValue("name", "")
             Me.Pub_Title = rkNotesBranotix.GetValue("title", "")
-            Me.INIPass = rkNotesBranotix.GetValue("NotesIniPath", "")
+            Me.INIPath = rkNotesBranotix.GetValue("NotesIniPath", "")
             rkNotesBranotix.Close()
         End If
 
@@ -44,7 +44,7 @@ Public Class Form1
     Public Sub MailCheck()
         'notes.ini からメールサーバーとメールファイルを取得(未設定なら何もしない)
         Dim ini As New IniFile
-        ini.FilePath = Me.INIPass
+        ini.FilePath = Me.INIPath
         Dim server As String = ini.ReadString("Notes", "MailServer", "")
         Dim mailFile As String = ini.ReadString("Notes", "MailFile", "")
         If mailFile = "" Then Exit Sub

@@ -7,7 +7,7 @@ Public Class Form2
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.TxtName.Text = Form1.Pub_Name
         Me.TxtTitle.Text = Form1.Pub_Title
-        Me.txtIniDir.Text = Form1.INIPass
+        Me.txtIniDir.Text = Form1.INIPath
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -49,7 +49,7 @@ Public Class Form2
 
         Form1.Pub_Name = Me.TxtName.Text
         Form1.Pub_Title = Me.TxtTitle.Text
-        Form1.INIPass = Me.txtIniDir.Text
+        Form1.INIPath = Me.txtIniDir.Text
 
         Me.Close()
     End Sub

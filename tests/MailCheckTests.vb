@@ -16,7 +16,7 @@ Public Class MailCheckTests
         WriteMail("1.txt", "【至急】会議室の変更", "2026/12/01 09:00", "本日の会議は 3F です。")
         WriteMail("2.txt", "見積もりの件", "2026/12/01 09:30", "山田様" & vbCrLf & "お世話になっております。")
         WriteMail("3.txt", "社内報", "2026/12/01 10:00", New String("あ"c, 100) & "山田")
-        f.INIPass = System.IO.Path.Combine(dir, "notes.ini")
+        f.INIPath = System.IO.Path.Combine(dir, "notes.ini")
         f.Pub_Name = "山田"
         f.Pub_Title = "至急"
     End Sub

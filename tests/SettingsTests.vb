@@ -21,7 +21,7 @@ Public Class SettingsTests
             f.Show()
             Assert.Equal("山田", f.Pub_Name)
             Assert.Equal("至急", f.Pub_Title)
-            Assert.Equal("/home/yamada/notes.ini", f.INIPass)
+            Assert.Equal("/home/yamada/notes.ini", f.INIPath)
             f.mnuSyuryo.PerformClick()
         End Using
     End Sub
@@ -46,7 +46,7 @@ Public Class SettingsTests
         Dim main As NotesBranotix.Form1 = NotesBranotix.My.MyProject.Forms.Form1
         Assert.Equal("鈴木", main.Pub_Name)
         Assert.Equal("見積", main.Pub_Title)
-        Assert.Equal("C:\Notes\notes.ini", main.INIPass)
+        Assert.Equal("C:\Notes\notes.ini", main.INIPath)
         main.mnuSyuryo.PerformClick()
     End Sub
 End Class
